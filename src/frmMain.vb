@@ -19,7 +19,7 @@ Public Class frmMain
         ' The default name carries a yyyyMMdd-HHmmss stamp, so a save at 09:30:00 gives a name
         ' ending in 093000.csv.
         strFile = Get_FileName("患者検索結果" & DateTime.Now.ToString("yyyyMMdd-HHmmss") & ".csv", _
-                                Get_AppPath2, "CSVファイル(*.csv)|*.csv|すべてのファイル(*.*)|*.*", "保存先の指定")
+                                Get_AppPath, "CSVファイル(*.csv)|*.csv|すべてのファイル(*.*)|*.*", "保存先の指定")
 
         ' An empty name stops the export.
         If strFile.Length = 0 Then
@@ -129,7 +129,7 @@ Public Class frmMain
                 .Value = CDate(Add_Month_lastday(Date.Today.ToString("yyyy/MM/dd"), -2))
             End With
 
-            strNpgsqlConnection = Create_Connection_Npgsql2()
+            strNpgsqlConnection = Create_Connection_Npgsql()
             NpgsqlConn = New NpgsqlConnection(strNpgsqlConnection)
             NpgsqlCmd = New NpgsqlCommand
             NpgsqlConn.Open()
@@ -201,7 +201,7 @@ Public Class frmMain
 
     Private Sub mnuHelpManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpManual.Click
         ' The PDF opens in whatever application is associated with it.
-        System.Diagnostics.Process.Start(Get_AppPath2() & "\manual.pdf")
+        System.Diagnostics.Process.Start(Get_AppPath() & "\manual.pdf")
     End Sub
 
     Private Sub mnuHelpVerUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpVerup.Click

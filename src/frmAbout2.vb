@@ -1,0 +1,13 @@
+'バージョン情報
+Public Class frmAbout2
+
+    Private Sub frmAbout2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblTitle.Text = My.Application.Info.Title
+        lblVersion.Text = "バージョン " & My.Application.Info.Version.ToString
+        lblCopyright.Text = My.Application.Info.Copyright
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        Me.Close()
+    End Sub
+End Class

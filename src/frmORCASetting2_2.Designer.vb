@@ -1,0 +1,159 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmORCASetting2_2
+    Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.txtIPAddress = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.txtPort = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtDBName = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.txtUser = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.txtPassword = New System.Windows.Forms.TextBox
+        Me.cmdSave = New System.Windows.Forms.Button
+        Me.cmdCancel = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(12, 15)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(110, 20)
+        Me.Label1.Text = "アドレス"
+        '
+        'txtIPAddress
+        '
+        Me.txtIPAddress.Location = New System.Drawing.Point(128, 12)
+        Me.txtIPAddress.Name = "txtIPAddress"
+        Me.txtIPAddress.Size = New System.Drawing.Size(200, 22)
+        Me.txtIPAddress.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(12, 45)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(110, 20)
+        Me.Label2.Text = "ポート"
+        '
+        'txtPort
+        '
+        Me.txtPort.Location = New System.Drawing.Point(128, 42)
+        Me.txtPort.Name = "txtPort"
+        Me.txtPort.Size = New System.Drawing.Size(200, 22)
+        Me.txtPort.TabIndex = 1
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(12, 75)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(110, 20)
+        Me.Label3.Text = "データベース"
+        '
+        'txtDBName
+        '
+        Me.txtDBName.Location = New System.Drawing.Point(128, 72)
+        Me.txtDBName.Name = "txtDBName"
+        Me.txtDBName.Size = New System.Drawing.Size(200, 22)
+        Me.txtDBName.TabIndex = 2
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(12, 105)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(110, 20)
+        Me.Label4.Text = "ユーザー"
+        '
+        'txtUser
+        '
+        Me.txtUser.Location = New System.Drawing.Point(128, 102)
+        Me.txtUser.Name = "txtUser"
+        Me.txtUser.Size = New System.Drawing.Size(200, 22)
+        Me.txtUser.TabIndex = 3
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(12, 135)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(110, 20)
+        Me.Label5.Text = "パスワード"
+        '
+        'txtPassword
+        '
+        Me.txtPassword.Location = New System.Drawing.Point(128, 132)
+        Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.Size = New System.Drawing.Size(200, 22)
+        Me.txtPassword.TabIndex = 4
+        Me.txtPassword.PasswordChar = "*"c
+        '
+        'cmdSave
+        '
+        Me.cmdSave.Location = New System.Drawing.Point(134, 168)
+        Me.cmdSave.Name = "cmdSave"
+        Me.cmdSave.Size = New System.Drawing.Size(94, 28)
+        Me.cmdSave.TabIndex = 5
+        Me.cmdSave.Text = "保存"
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.Location = New System.Drawing.Point(234, 168)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(94, 28)
+        Me.cmdCancel.TabIndex = 6
+        Me.cmdCancel.Text = "キャンセル"
+        '
+        'frmORCASetting2_2
+        '
+        Me.ClientSize = New System.Drawing.Size(342, 208)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.txtIPAddress)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.txtPort)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.txtDBName)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.txtUser)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.txtPassword)
+        Me.Controls.Add(Me.cmdSave)
+        Me.Controls.Add(Me.cmdCancel)
+        Me.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmORCASetting2_2"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "ORCA設定"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtIPAddress As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtPort As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtDBName As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtUser As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtPassword As System.Windows.Forms.TextBox
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
+    Friend WithEvents cmdCancel As System.Windows.Forms.Button
+End Class
