@@ -136,9 +136,9 @@ Public Class frmMain
             NpgsqlConnOpen = True
 
         Catch ex As Exception
-            ' Connection failures are recognised by this Japanese text in the exception message.
-            ' Any other error shows the raw message.
-            If ex.Message.IndexOf("接続の確立に失敗") > 0 Then
+            ' Connection failures are recognised by their Npgsql exception, or by this Japanese text
+            ' in the exception message. Any other error shows the raw message.
+            If TypeOf ex Is NpgsqlException OrElse ex.Message.IndexOf("接続の確立に失敗") > 0 Then
                 MessageBox.Show("ORCAに接続できません。", "ORCA接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 NpgsqlConnOpen = False
             Else
@@ -181,7 +181,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            If ex.Message.IndexOf("接続の確立に失敗") > 0 Then
+            If TypeOf ex Is NpgsqlException OrElse ex.Message.IndexOf("接続の確立に失敗") > 0 Then
                 MessageBox.Show("ORCAに接続できません。", "ORCA接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 NpgsqlConnOpen = False
             Else
