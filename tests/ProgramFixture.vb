@@ -46,8 +46,23 @@ Public Class ProgramFixture
         ctlUI.Invoke(act)
     End Sub
 
-    Public Sub Search()
-        Run(Sub() Main.cmdSearch.PerformClick())
+    ' Clears the search conditions, sets the given ones and presses 検索.
+    Public Sub Search(Optional ByVal actConditions As Action(Of frmMain) = Nothing)
+        Run(Sub()
+                For Each txt In {Main.txtCode, Main.txtName, Main.txtKinki, Main.txtAllergie, Main.txtKansen, Main.txtComment}
+                    txt.Text = ""
+                Next
+                For Each cmb In {Main.cmbCode, Main.cmbName, Main.cmbKinki, Main.cmbAllergie, Main.cmbKansen, Main.cmbComment}
+                    cmb.Text = "完全一致"
+                Next
+                Main.cmbSex.Text = ""
+                Main.cmbKashira1.Text = ""
+                Main.cmbKashira2.Text = ""
+                Main.cmbLastDay.Text = "無視"
+                Main.optSort1.Checked = True
+                If actConditions IsNot Nothing Then actConditions(Main)
+                Main.cmdSearch.PerformClick()
+            End Sub)
     End Sub
 
     Public Function Cells(ByVal intColumn As Integer) As String()
@@ -71,9 +86,9 @@ Public Class ProgramFixture
                 End With
             ElseIf frm.GetType.Name = "MessageBoxForm" Then
                 Messages.Add(frm.Text)
-                Dim rslt As DialogResult = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK)
+                Dim strAnswer As String = If(Answers.Count > 0, Answers.Dequeue, DialogResult.OK).ToString
                 Dim btns = Descendants(frm).OfType(Of Button)
-                Dim btn = btns.FirstOrDefault(Function(b) b.DialogResult = rslt)
+                Dim btn = btns.FirstOrDefault(Function(b) b.Text.Replace("&", "") = strAnswer)
                 If btn Is Nothing Then btn = btns.First
                 btn.PerformClick()
             Else
