@@ -182,7 +182,7 @@ Module modCommon
 
             If verNew > My.Application.Info.Version Then
                 If MessageBox.Show("新しいバージョン " & verNew.ToString & " があります。" & vbCrLf & "ダウンロードページを開きますか？", _
-                                   "バージョンアップ確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                                   "新バージョンのお知らせ", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Process.Start(strUpdateURL)
                 End If
             Else
