@@ -51,6 +51,10 @@ Public Class frmKaniPass
     End Sub
 
     Private Sub lnkMemberHP_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkMemberHP.LinkClicked
-        Process.Start(strMemberHP)
+        Try
+            Process.Start(strMemberHP)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
 End Class

@@ -191,7 +191,7 @@ Module modCommon
             End If
             Return 0
         Catch ex As Exception
-            MessageBox.Show("バージョン情報を取得できませんでした。" & vbCrLf & ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show("バージョンアップ確認に失敗しました。" & vbCrLf & ex.Message, "エラー発生", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return -1
         End Try
     End Function
