@@ -2,7 +2,6 @@
 Public Class frmORCASetting2_2
 
     Private Sub frmORCASetting2_2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Get_Sys_ORCA2()
         txtIPAddress.Text = strORCAIPAddress
         txtPort.Text = strORCAPort
         txtDBName.Text = strORCADBName
