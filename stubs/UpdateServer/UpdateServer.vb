@@ -5,7 +5,7 @@
 Public Module UpdateServer
 
     Public Sub Main(ByVal args As String())
-        Dim lsnServer As Net.Sockets.TcpListener = Start(CInt(args(0)), args(1))
+        Start(CInt(args(0)), args(1))
         Console.WriteLine("更新情報の代替サーバー: 127.0.0.1:" & args(0))
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
