@@ -27,11 +27,12 @@ Public Class frmMain
             Exit Sub
         End If
 
-        ' If the user answers No, the existing file is kept and DGV2CSV is still called with the
-        ' same path.
+        ' If the user answers No, the existing file is kept and the export stops.
         If System.IO.File.Exists(strFile) Then
             If MessageBox.Show("同一名のファイルがあります。削除後に実施しますか？", "削除確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 System.IO.File.Delete(strFile)
+            Else
+                Exit Sub
             End If
         End If
         Cursor.Current = Cursors.WaitCursor
@@ -55,7 +56,10 @@ Public Class frmMain
 
         Cursor.Current = Cursors.WaitCursor
 
+        ' Set_Data lets clicks through while it reads, so 検索 is off until it returns.
+        cmdSearch.Enabled = False
         intRtn = Set_Data()
+        cmdSearch.Enabled = True
 
         Cursor.Current = Cursors.Default
 

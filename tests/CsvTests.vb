@@ -39,7 +39,7 @@ Public Class CsvTests
     End Sub
 
     <Fact>
-    Public Sub ExistingFileIsReplacedOnYesAndAddedToOnNo()
+    Public Sub ExistingFileIsReplacedOnYesAndKeptOnNo()
         fx.Search(Sub(f) f.txtCode.Text = "00012")
         fx.Run(Sub() fx.Main.cmdOut.PerformClick())
         fx.Answers.Enqueue(DialogResult.Yes)
@@ -48,6 +48,6 @@ Public Class CsvTests
         Assert.Equal(2, ReadCsv().Count)
         fx.Answers.Enqueue(DialogResult.No)
         fx.Run(Sub() fx.Main.cmdOut.PerformClick())
-        Assert.Equal(4, ReadCsv().Count)
+        Assert.Equal(2, ReadCsv().Count)
     End Sub
 End Class
