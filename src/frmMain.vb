@@ -220,21 +220,10 @@ Public Class frmMain
     Private Function Set_Data() As Integer
         Dim intRtn As Integer = -1
         Dim i As Integer
-        Dim j As Integer
-        Dim intIdx As Integer = 0
         Dim intCnt As Integer = 0
-        Dim intOffset As Integer = 0
         Dim strOrder1 As String
-        Dim strOrder2 As String
 
-        Dim strBufOrder As String = ""
-        Dim strBufName As String = ""
-        Dim strSexNow As String
-
-        Dim intStart As Integer
         Dim strBIko As String = ""
-
-        Dim strBufTaboo1 As String = ""
 
         Dim strSQL As String
         Dim strMainSQL As String
@@ -243,21 +232,15 @@ Public Class frmMain
 
         Dim strPtnum As String
         Dim strKanaName As String
-        Dim strKanaName1 As String
-        Dim strKanaName2 As String
         Dim strName As String
         Dim strSex As String
         Dim strBirth As String
         Dim strNyuDay As String
         Dim strNDay As String
-        Dim strGDay As String
         Dim strAllergy As String
         Dim strKansen As String
         Dim strComment As String
         Dim strTaboo As String
-        Dim strNStyymd As String
-        Dim strGStyymd As String
-        Dim strDate As Date
 
         strSQL = ""
         strMainSQL = ""
