@@ -225,7 +225,7 @@ Public Class frmMain
 
         Dim strBIko As String = ""
 
-        Dim strSQL As String
+        Dim strGroupBy As String
         Dim strMainSQL As String
         Dim strWHERE As String
         Dim strCOND As String
@@ -242,7 +242,7 @@ Public Class frmMain
         Dim strComment As String
         Dim strTaboo As String
 
-        strSQL = ""
+        strGroupBy = ""
         strMainSQL = ""
         strWHERE = ""
 
@@ -252,7 +252,7 @@ Public Class frmMain
             ' The two Max(case ...) columns give separate last dates for nyugaikbn '1' and '2' in
             ' one grouped row per patient. The LEFT JOIN keeps patients who have no visit rows as
             ' long as no date condition is set.
-            strSQL = "SELECT tbl_ptnum.ptnum, tbl_ptinf.ptid, tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, tbl_ptinf.birthday," & _
+            strMainSQL = "SELECT tbl_ptnum.ptnum, tbl_ptinf.ptid, tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, tbl_ptinf.birthday," & _
                           "tbl_ptinf.taboo_1,tbl_ptinf.taboo_2,tbl_ptinf.allergy_1,tbl_ptinf.allergy_2,tbl_ptinf.kansensyo_1,tbl_ptinf.kansensyo_2," & _
                           "tbl_ptinf.comment_1,tbl_ptinf.comment_2, " & _
                           "Max(case when nyugaikbn='1' then sryymd else Null end)  AS nlastday, " & _
@@ -260,11 +260,9 @@ Public Class frmMain
                           "FROM (tbl_ptinf INNER JOIN tbl_ptnum ON tbl_ptinf.ptid = tbl_ptnum.ptid) " & _
                           "LEFT JOIN tbl_jyurrk ON tbl_ptinf.ptid = tbl_jyurrk.ptid"
 
-            strMainSQL = strSQL
-
             ' Every non-aggregated column in the SELECT above must also be listed here. A column
             ' added to one list must be added to the other.
-            strSQL = " GROUP BY tbl_ptnum.ptnum, tbl_ptinf.ptid,  tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, tbl_ptinf.birthday," & _
+            strGroupBy = " GROUP BY tbl_ptnum.ptnum, tbl_ptinf.ptid,  tbl_ptinf.kananame, tbl_ptinf.name, tbl_ptinf.sex, tbl_ptinf.birthday," & _
                      "tbl_ptinf.taboo_1,tbl_ptinf.taboo_2,tbl_ptinf.allergy_1,tbl_ptinf.allergy_2,tbl_ptinf.kansensyo_1,tbl_ptinf.kansensyo_2," & _
                      "tbl_ptinf.comment_1,tbl_ptinf.comment_2"
 
@@ -552,7 +550,7 @@ Public Class frmMain
             End With
 
             ' The pieces must be joined in this order: SELECT, WHERE, GROUP BY, ORDER BY.
-            intRtn = Execute_QueryNpgSQL(strMainSQL & strWHERE & strSQL & strOrder1, 1)
+            intRtn = Execute_QueryNpgSQL(strMainSQL & strWHERE & strGroupBy & strOrder1, 1)
 
             Cursor.Current = Cursors.WaitCursor
 
