@@ -221,9 +221,9 @@ Public Class frmMain
         Dim intRtn As Integer = -1
         Dim i As Integer
         Dim intCnt As Integer = 0
-        Dim strOrder1 As String
+        Dim strOrder As String
 
-        Dim strBIko As String = ""
+        Dim strStartDay As String = ""
 
         Dim strGroupBy As String
         Dim strMainSQL As String
@@ -235,8 +235,8 @@ Public Class frmMain
         Dim strName As String
         Dim strSex As String
         Dim strBirth As String
-        Dim strNyuDay As String
-        Dim strNDay As String
+        Dim strLastDay As String
+        Dim strEndDay As String
         Dim strAllergy As String
         Dim strKansen As String
         Dim strComment As String
@@ -506,10 +506,10 @@ Public Class frmMain
                     ' The year-month match runs from the first of the month to the date
                     ' Get_GetumatuDay returns, with the slashes stripped. Dates are compared as
                     ' yyyyMMdd strings, where string order equals date order.
-                    strBIko = Me.txtLDay.Value.ToString("yyyyMM01")
-                    strNDay = Get_GetumatuDay(Me.txtLDay.Value.ToString("yyyy/MM/dd"))
-                    strNDay = strNDay.Replace("/", "")
-                    strCOND = strCOND & ">='" & strBIko & "' AND sryymd<='" & strNDay & "')"
+                    strStartDay = Me.txtLDay.Value.ToString("yyyyMM01")
+                    strEndDay = Get_GetumatuDay(Me.txtLDay.Value.ToString("yyyy/MM/dd"))
+                    strEndDay = strEndDay.Replace("/", "")
+                    strCOND = strCOND & ">='" & strStartDay & "' AND sryymd<='" & strEndDay & "')"
                 ElseIf Me.cmbLastDay.Text = "以後" Then
                     strCOND = strCOND & ">='" & Me.txtLDay.Value.ToString("yyyyMMdd") & "')"
                 End If
@@ -524,16 +524,16 @@ Public Class frmMain
 
             End If
 
-            strOrder1 = ""
+            strOrder = ""
             If optSort1.Checked = True Then
-                strOrder1 = " ORDER BY kananame"
+                strOrder = " ORDER BY kananame"
             ElseIf optSort2.Checked = True Then
-                strOrder1 = " ORDER BY ptnum"
+                strOrder = " ORDER BY ptnum"
             ElseIf optSort3.Checked = True Then
                 ' Terminal-digit order sorts on the last two characters of ptnum, then on the
                 ' whole ptnum to break ties. For ptnum "12345", SUBSTR starts at position 5-2+1 =
                 ' 4 and gives "45".
-                strOrder1 = " ORDER BY SUBSTR(ptnum,LENGTH(ptnum)-2+1,LENGTH(ptnum)),ptnum"
+                strOrder = " ORDER BY SUBSTR(ptnum,LENGTH(ptnum)-2+1,LENGTH(ptnum)),ptnum"
             End If
 
             With Me.dgvData
@@ -550,7 +550,7 @@ Public Class frmMain
             End With
 
             ' The pieces must be joined in this order: SELECT, WHERE, GROUP BY, ORDER BY.
-            intRtn = Execute_QueryNpgSQL(strMainSQL & strWHERE & strGroupBy & strOrder1, 1)
+            intRtn = Execute_QueryNpgSQL(strMainSQL & strWHERE & strGroupBy & strOrder, 1)
 
             Cursor.Current = Cursors.WaitCursor
 
@@ -589,8 +589,8 @@ Public Class frmMain
                         .Rows(i).Cells(4).Value = strBirth
 
                         ' The 最終来院 column shows glastday, the latest nyugaikbn '2' date.
-                        strNyuDay = Convert_ORCADate(NpgsqlDataRdr("glastday").ToString.Trim)
-                        .Rows(i).Cells(5).Value = strNyuDay
+                        strLastDay = Convert_ORCADate(NpgsqlDataRdr("glastday").ToString.Trim)
+                        .Rows(i).Cells(5).Value = strLastDay
 
                         ' The two columns are joined with a space, so a patient with both empty
                         ' gets a single space.
