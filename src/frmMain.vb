@@ -224,6 +224,7 @@ Public Class frmMain
         Dim strOrder As String
 
         Dim strStartDay As String = ""
+        Dim strEndDay As String
 
         Dim strGroupBy As String
         Dim strMainSQL As String
@@ -236,7 +237,6 @@ Public Class frmMain
         Dim strSex As String
         Dim strBirth As String
         Dim strLastDay As String
-        Dim strEndDay As String
         Dim strAllergy As String
         Dim strKansen As String
         Dim strComment As String
